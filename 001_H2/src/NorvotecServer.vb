@@ -24,7 +24,7 @@ Friend Class NorvotecServer
 
     Friend Sub New()
 
-        CurrentNorvotecVersion = Configuration.ConfigurationManager.AppSettings("NorvotecDllVersion")
+        CurrentNorvotecVersion = Global.System.Configuration.ConfigurationManager.AppSettings("NorvotecDllVersion")
 
         If CurrentNorvotecVersion = String.Empty Then
 

@@ -1,0 +1,34 @@
+#!/usr/bin/env bash
+# Builds every project of the three parts and runs every test project under Mono.
+# On a clean machine it first installs what is missing from Debian's packages.
+set -euo pipefail
+cd "$(dirname "$0")"
+
+packages="mono-runtime mono-devel libmono-system-windows-forms4.0-cil libmono-system-servicemodel4.0a-cil xvfb xauth"
+missing=""
+for p in $packages; do
+    dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"
+done
+if [ -n "$missing" ]; then
+    apt-get update
+    DEBIAN_FRONTEND=noninteractive apt-get install -y $missing
+fi
+
+export MONO_IOMAP=all
+projects="
+001_H2/src/H2.vbproj 001_H2/example/H2Example.vbproj 001_H2/tests/H2.Tests.vbproj
+"
+for project in $projects; do
+    echo "== build $project"
+    dotnet build "$project" -nologo -v q
+done
+
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+status=0
+for project in $(printf '%s\n' $projects | grep /tests/); do
+    name=$(basename "${project%.*}")
+    dll=$(dirname "$project")/bin/Debug/net48/$name.dll
+    echo "== test $dll"
+    xvfb-run -a mono "$runner" "$dll" || status=1
+done
+exit $status
