@@ -332,6 +332,7 @@ Partial Public Class TydsVariableDHP
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)
             Me.tableTblDHPTemp = CType(Me.Table,tblDHPTempDataTable)
+            Me.zp = Me.tableTblDHPTemp
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

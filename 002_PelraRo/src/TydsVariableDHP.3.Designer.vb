@@ -252,6 +252,16 @@ Partial Public Class TydsVariableDHP
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Friend Sub InitVars()
+            Me.columnCFMs = MyBase.Columns("CFMs")
+            Me.columnDBsi = MyBase.Columns("DBsi")
+            Me.columnWBsi = MyBase.Columns("WBsi")
+            Me.columnRHsi = MyBase.Columns("RHsi")
+            Me.columnCFMe = MyBase.Columns("CFMe")
+            Me.columnDBei = MyBase.Columns("DBei")
+            Me.columnWBei = MyBase.Columns("WBei")
+            Me.columnRHei = MyBase.Columns("RHei")
+            Me.columnODs = MyBase.Columns("ODs")
+            Me.columnRowss = MyBase.Columns("Rowss")
             Me.CAAA0 = MyBase.Columns("CFMs")
             Me.sq = MyBase.Columns("DBsi")
             Me.sr = MyBase.Columns("WBsi")

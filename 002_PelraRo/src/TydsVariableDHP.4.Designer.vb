@@ -452,6 +452,7 @@ Partial Public Class TydsVariableDHP
             MyBase.Columns.Add(Me.columnSNCE)
             Me.columnSNHE = New Global.System.Data.DataColumn("SNHE", GetType(Double), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSNHE)
+            Me.InitVars
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
