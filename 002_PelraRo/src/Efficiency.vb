@@ -1038,12 +1038,11 @@ Public Class Efficiency
         'Heat pipe device
         Dim objAir As New PelraRo.AirDataFunction(dr("PAT"), dr("FS"))
 
-        ' The coefficients for both sides use ftp; only the tube diameter and fin density differ
-        ' between them.
+        ' Each side's coefficients come from its own tube diameter, fin type and fin density.
         Adelp = objAir.funAdelp(dr("odp"), dr("ftp"), dr("densityp"))
         Bdelp = objAir.funBdelp(dr("odp"), dr("ftp"), dr("densityp"))
-        Adelp1 = objAir.funAdelp(dr("odr"), dr("ftp"), dr("densityr"))
-        Bdelp1 = objAir.funBdelp(dr("odr"), dr("ftp"), dr("densityr"))
+        Adelp1 = objAir.funAdelp(dr("odr"), dr("ftr"), dr("densityr"))
+        Bdelp1 = objAir.funBdelp(dr("odr"), dr("ftr"), dr("densityr"))
         ' F weights the wet rows in funDeltPh, and densityp is passed in as its FPI.
         F = funF(T2DB, dr("DBpo"), dr("DBri"), T5DB, dr("densityp"), dr("TDPp")) 'v1.46
         ' The return side is always dry, so it uses funDeltPc over rowsr. The supply side uses the
@@ -1084,8 +1083,8 @@ Public Class Efficiency
 
         Adelp = objAir.funAdelp(dr("odp"), dr("ftp"), dr("densityp"))
         Bdelp = objAir.funBdelp(dr("odp"), dr("ftp"), dr("densityp"))
-        Adelp1 = objAir.funAdelp(dr("odr"), dr("ftp"), dr("densityr"))
-        Bdelp1 = objAir.funBdelp(dr("odr"), dr("ftp"), dr("densityr"))
+        Adelp1 = objAir.funAdelp(dr("odr"), dr("ftr"), dr("densityr"))
+        Bdelp1 = objAir.funBdelp(dr("odr"), dr("ftr"), dr("densityr"))
         dr("dPr") = funDeltPc(Adelp1, Bdelp1, dr("rowsr"), dr("Vri"), dr("Vro"), dr("SFPMr"))
         ' This follows the same steps as the wet case, but the supply side counts all rowsp rows
         ' as dry.

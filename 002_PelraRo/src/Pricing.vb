@@ -134,7 +134,34 @@ Public Class Pricing
 	Private hrmRows As Integer = 0
 	Private coils As Integer = 0
 	Private coilArrangementID As Integer = 0
-	Private gaugeFactor As Single = 0
+	''' <summary>
+	''' The sheet metal gauge's weight per square foot, which the sheet metal weight and the header
+	''' and mixing boxes share.
+	''' </summary>
+	Private ReadOnly Property gaugeFactor As Decimal
+		Get
+			Dim weightPerSqFt As Decimal
+			' Weight per square foot comes from the sheet metal index. Unlisted indexes such as 60
+			' leave it at 0, which makes the sheet metal weight 0.
+			Select Case sheetmetalIndex
+				Case 45
+					weightPerSqFt = 1.656D
+				Case 49
+					weightPerSqFt = 2.156D
+				Case 50
+					weightPerSqFt = 2.656D
+				Case 54
+					weightPerSqFt = 3.281D
+				Case 55
+					weightPerSqFt = 4.531D
+				Case 59
+					weightPerSqFt = 2.7D
+				Case 67
+					weightPerSqFt = 3.281D
+			End Select
+			Return weightPerSqFt
+		End Get
+	End Property
 
 	''' <summary>
 	''' Diagnostics from the multiplier checks. Nothing in this class clears the list, so entries
@@ -229,7 +256,7 @@ Public Class Pricing
 
 			coilRows = dr("rowsp")
 
-			tubeDiam = CInt(dr("TubesID"))
+			tubeDiam = dr("TubesID")
 			fpi = dr("Densityp")
 			segments = dr("HPDepth")
 			refrigerantID = dr("RefrigerantID")
@@ -869,7 +896,7 @@ Public Class Pricing
 
 		' Prices fin, tube, casing, support, header, hairpin and end-plate quantities at their
 		' rate fields, adds labor and overhead that grow with length, and multiplies everything by
-		' rows × sections. The fin and tube formulas read hrmRows rather than coilRows.
+		' rows × sections.
 		endPlates = 4
 		totalRows = 0
 
@@ -889,8 +916,8 @@ Public Class Pricing
 			stackHeight = Math.Ceiling(SHPPreCool / 5)
 		End If
 
-		finWeight = stackHeight * SLPPreCool * fpi * wt * hrmRows / 8
-		tubeWeight = SLPPreCool / 1.25 * hrmRows * (stackHeight + 1.781) * 1.015 * 0.008792 * 1.05
+		finWeight = stackHeight * SLPPreCool * fpi * wt * coilRows / 8
+		tubeWeight = SLPPreCool / 1.25 * coilRows * (stackHeight + 1.781) * 1.015 * 0.008792 * 1.05
 		casingArea = (CDbl(SLPPreCool + 4) * 52 + stackHeight * 42.5) * 1.5 / 144
 		headerWeight = (SLPPreCool / 1.25 * 6 / fc + 6) * rate
 		hairpinQty = SLPPreCool / 1.25 * 2
@@ -973,9 +1000,9 @@ Public Class Pricing
 					End If
 				Else
 					If fl < 80 Then
-						price = priceBelow80((index - 1) * 6 + rows - 1)
+						price = priceBelow80((index - 2) * 6 + rows - 1)
 					Else
-						price = priceAbove80((index - 1) * 6 + rows - 1)
+						price = priceAbove80((index - 2) * 6 + rows - 1)
 					End If
 				End If
 			End If
@@ -1093,24 +1120,7 @@ Public Class Pricing
 		Dim flangeWidth As Decimal
 		Dim weightPerSqFt As Decimal
 
-		' Weight per square foot comes from the sheet metal index. Unlisted indexes such as 60
-		' leave it at 0, which makes the sheet metal weight 0.
-		Select Case sheetmetalIndex
-			Case 45
-				weightPerSqFt = 1.656D
-			Case 49
-				weightPerSqFt = 2.156D
-			Case 50
-				weightPerSqFt = 2.656D
-			Case 54
-				weightPerSqFt = 3.281D
-			Case 55
-				weightPerSqFt = 4.531D
-			Case 59
-				weightPerSqFt = 2.7D
-			Case 67
-				weightPerSqFt = 3.281D
-		End Select
+		weightPerSqFt = gaugeFactor
 
 		' The flange widens with rows. For example, 4 rows below length 80 give 1.5 + 1.5 + 0.25 =
 		' 3.25.
@@ -1284,13 +1294,13 @@ Public Class Pricing
 		minCost1 = 100
 		minCost2 = 150
 
-		' Styles 44 and 28 use hrmRows, flat minimums, and half the cost for coil types 82 and 83.
+		' Styles 44 and 28 use flat minimums, and half the cost for coil types 82 and 83.
 		If modelStyleID = 44 Or modelStyleID = 28 Then
 			Select Case coatingID
 				Case 1
 					CalcCoatingCost = 0
 				Case 2
-					coatingRate = 0.000002 * (hrmRows * fpi) ^ 3 + 0.0005 * (hrmRows * fpi) ^ 2 + 0.1938 * (hrmRows * fpi) + 12.373
+					coatingRate = 0.000002 * (coilRows * fpi) ^ 3 + 0.0005 * (coilRows * fpi) ^ 2 + 0.1938 * (coilRows * fpi) + 12.373
 					coatCost = Math.Max(coatingRate * area, minCost1)
 					If coils = 82 Or coils = 83 Then
 						adjustedCost = 0.5 * coatCost
