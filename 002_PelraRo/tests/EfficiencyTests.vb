@@ -2,16 +2,11 @@ Imports PelraRo
 
 Public Class EfficiencyTests
     Private Shared Function PressureDropRow(ByVal supplyFins As String, ByVal returnFins As String) As DataRow
-        Dim table As New DataTable()
-        Dim values As New Dictionary(Of String, Object) From {
+        Return RowOf(New Dictionary(Of String, Object) From {
             {"PAT", 14.696}, {"FS", 1.0}, {"odp", "1/2"}, {"odr", "1/2"}, {"ftp", supplyFins}, {"ftr", returnFins},
             {"densityp", 10}, {"densityr", 10}, {"rowsp", 4}, {"rowsr", 4}, {"flp", 60.0}, {"flr", 60.0},
             {"Vpi", 13.3}, {"Vpo", 13.0}, {"Vri", 13.5}, {"Vro", 13.8}, {"SFPMp", 500.0}, {"SFPMr", 500.0},
-            {"HPTMC", False}, {"dPp", 0.0}, {"dPr", 0.0}}
-        For Each name In values.Keys
-            table.Columns.Add(name, values(name).GetType())
-        Next
-        Return table.Rows.Add(values.Values.ToArray())
+            {"HPTMC", False}, {"dPp", 0.0}, {"dPr", 0.0}})
     End Function
 
     <Fact>

@@ -40,17 +40,12 @@ Public Class PricingTests
     End Sub
 
     Private Shared Function PriceRow(ByVal tube As String) As DataRow
-        Dim table As New DataTable()
-        Dim values As New Dictionary(Of String, Object) From {
+        Return RowOf(New Dictionary(Of String, Object) From {
             {"Fins", "Copper"}, {"SheetmetalIndex", 50}, {"ModelStyleID", 44}, {"ModelName", "HRM"}, {"NoofValves", 0},
             {"FHP", 48}, {"FLP", 72}, {"FHR", 48}, {"FLR", 72}, {"Quantity", 1}, {"CoatingID", 1}, {"SpanPreCoolRH", 0},
             {"rowsp", 4}, {"TubesID", tube}, {"Densityp", 10}, {"HPDepth", 12}, {"RefrigerantID", 33}, {"ControlBoxID", 5},
             {"DrainPan", False}, {"DuctFlange", False}, {"FoamFilled", False}, {"ControlBoxModelID", 0},
-            {"HeadersWeight", 0}, {"StackingSections", 1}, {"UpUnderFrame", 2}, {"Damper", False}, {"ProductLine", 0}}
-        For Each name In values.Keys
-            table.Columns.Add(name, values(name).GetType())
-        Next
-        Return table.Rows.Add(values.Values.ToArray())
+            {"HeadersWeight", 0}, {"StackingSections", 1}, {"UpUnderFrame", 2}, {"Damper", False}, {"ProductLine", 0}})
     End Function
 
     <Fact>
