@@ -17,7 +17,7 @@ fi
 export MONO_IOMAP=all
 projects="
 001_H2/src/H2.vbproj 001_H2/example/H2Example.vbproj 001_H2/tests/H2.Tests.vbproj
-002_PelraRo/src/PelraRo.vbproj 002_PelraRo/tests/PelraRo.Tests.vbproj
+002_PelraRo/src/PelraRo.vbproj 002_PelraRo/example/PelraRoExample.vbproj 002_PelraRo/tests/PelraRo.Tests.vbproj
 "
 for project in $projects; do
     echo "== build $project"
