@@ -15,9 +15,14 @@ if [ -n "$missing" ]; then
 fi
 
 export MONO_IOMAP=all
+echo "== build stubs/kernel32/libkernel32.so"
+gcc -shared -fPIC -O2 -Wall -o stubs/kernel32/libkernel32.so stubs/kernel32/kernel32.c -lrt -lpthread
+
 projects="
 001_H2/src/H2.vbproj 001_H2/example/H2Example.vbproj 001_H2/tests/H2.Tests.vbproj
 002_PelraRo/src/PelraRo.vbproj 002_PelraRo/example/PelraRoExample.vbproj 002_PelraRo/tests/PelraRo.Tests.vbproj
+stubs/Revit/RevitAPI.csproj stubs/HvacSolution/HvacSolution.csproj
+003_PeldaLio/src/PeldaLio.csproj 003_PeldaLio/example/PeldaLioHost.csproj 003_PeldaLio/tests/PeldaLio.Tests.csproj
 "
 for project in $projects; do
     echo "== build $project"
@@ -28,8 +33,9 @@ runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.conso
 status=0
 for project in $(printf '%s\n' $projects | grep /tests/); do
     name=$(basename "${project%.*}")
-    dll=$(dirname "$project")/bin/Debug/net48/$name.dll
+    dir=$(dirname "$project")/bin/Debug/net48
+    dll=$dir/$name.dll
     echo "== test $dll"
-    xvfb-run -a mono "$runner" "$dll" || status=1
+    xvfb-run -a mono "$runner" "$dll" -noshadow || status=1
 done
 exit $status

@@ -1447,7 +1447,7 @@ namespace PeldaLio
             MyListViewItemComparer lvwItemComparer = this.listViewRevit.ListViewItemSorter as MyListViewItemComparer;
             if (lvwItemComparer == null)
             {
-                lvwItemComparer = new MyListViewItemComparer(2, e.Column);
+                lvwItemComparer = new MyListViewItemComparer(3, e.Column);
                 this.listViewRevit.ListViewItemSorter = lvwItemComparer;
             }
             else
@@ -1464,7 +1464,7 @@ namespace PeldaLio
             MyListViewItemComparer lvwItemComparer = this.listViewMapped.ListViewItemSorter as MyListViewItemComparer;
             if (lvwItemComparer == null)
             {
-                lvwItemComparer = new MyListViewItemComparer(4, e.Column);
+                lvwItemComparer = new MyListViewItemComparer(5, e.Column);
                 this.listViewMapped.ListViewItemSorter = lvwItemComparer;
             }
             else
