@@ -442,16 +442,17 @@ Public Class binCalc
             Dim precool As Double = If(supplyOnP, row("Qp"), 0)
             Dim reheat As Double = If(supplyOnR, row("Qr"), 0)
             Dim costPerBtu As Double = If(row("ert") = "Electric", row("costele") / 3412.14, row("costgas") / 100000)
+            Dim fanPower = FanKW(row)
             row("ESP") = precool * hours
             row("ESR") = reheat * hours
             row("MSPH") = precool / (row("eer") * 1000) * row("costele")
             row("MSPy") = row("MSPH") * hours
             row("MSRH") = reheat / row("burnereff") * costPerBtu
             row("MSRy") = row("MSRH") * hours
-            row("CostFanH") = FanKW(row) * row("costele")
+            row("CostFanH") = fanPower * row("costele")
             row("CostFany") = row("CostFanH") * hours
             row("TotalSavingY") = row("MSPy") + row("MSRy") - row("CostFany")
-            row("SNCE") = (precool / (row("eer") * 1000) - FanKW(row)) * hours
+            row("SNCE") = (precool / (row("eer") * 1000) - fanPower) * hours
             row("SNHE") = row("ESR") / row("burnereff")
             TotalSavingY += row("TotalSavingY")
             SNCE += row("SNCE")

@@ -63,11 +63,7 @@ namespace PeldaLio.Tests
             {
                 Assert.Equal(Result.Succeeded, Commands.Run(Commands.SampleModel(), "LaunchPeldaLio", out message));
                 // The launched program answers the add-in.
-                var mapping = new FileMappingHVACS();
-                Assert.True(mapping.Create());
-                var response = mapping.SendRequest("<RevitRequest><GetEquipment/></RevitRequest>");
-                mapping.Close();
-                Assert.Contains("AHU-1", new StreamReader(response).ReadToEnd());
+                Assert.Contains("AHU-1", Commands.PeerEquipment());
             }
             finally
             {

@@ -86,15 +86,6 @@ namespace PeldaLio.Tests
                 .Invoke(list, new object[] { EventArgs.Empty });
         }
 
-        /// <summary>What the peer answers to GetEquipment now.</summary>
-        static string PeerEquipment()
-        {
-            var mapping = new FileMappingHVACS();
-            mapping.Create();
-            var response = mapping.SendRequest("<RevitRequest><GetEquipment/></RevitRequest>");
-            mapping.Close();
-            return new StreamReader(response).ReadToEnd();
-        }
 
         [Fact]
         public void MapEquipmentLinksAndUnlinksInBothListsAndThePeer()
@@ -113,11 +104,11 @@ namespace PeldaLio.Tests
                 Select(form, "listViewRevit", "Supply Diffuser");
                 Commands.Press("Link")(form);
                 mappedAfterLink = Rows(form, "listViewMapped");
-                peerLinked = PeerEquipment();
+                peerLinked = Commands.PeerEquipment();
                 Select(form, "listViewMapped", "Pump");
                 Commands.Press("Unlink")(form);
                 hvacsAfterUnlink = Rows(form, "listViewHVACS");
-                peerUnlinked = PeerEquipment();
+                peerUnlinked = Commands.PeerEquipment();
                 Commands.Press("Close")(form);
             });
             Assert.Equal(Result.Succeeded, result);

@@ -36,7 +36,17 @@ namespace PeldaLio.Tests
             }
         }
 
-        public static Action<Form> Press(string button)
+        /// <summary>What the peer answers to GetEquipment now.</summary>
+        public static string PeerEquipment()
+        {
+            var mapping = new FileMappingHVACS();
+            Xunit.Assert.True(mapping.Create());
+            var response = mapping.SendRequest("<RevitRequest><GetEquipment/></RevitRequest>");
+            mapping.Close();
+            return new StreamReader(response).ReadToEnd();
+        }
+
+                public static Action<Form> Press(string button)
         {
             return form => Host.Click(form, button);
         }
