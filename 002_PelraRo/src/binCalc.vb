@@ -352,7 +352,7 @@ Public Class binCalc
 
     ''' <summary>
     ''' The DHP whose cooling coil carries FixedBTU: the coil leaving temperature is halved in on
-    ''' between 35 °F and the mixed air until the coil load Qcc meets FixedBTU.
+    ''' between 35 °F and the mixed air's dew point until the coil load Qcc meets FixedBTU.
     ''' </summary>
     Public Function DHPFixedCalculate(ByVal FixedBTU As Double, ByRef TotalSavingY As Double, ByRef SNCE As Double, ByRef SNHE As Double, ByRef clsDiag As Diag) As DataTable Implements ibinCalc.DHPFixedCalculate
         Dim table = NewWorkingTable()
@@ -360,7 +360,7 @@ Public Class binCalc
         TotalSavingY = 0 : SNCE = 0 : SNHE = 0
         Try
             For Each air As DataRow In DHPBins(clsDiag).Rows
-                Dim low As Double = 35, high As Double = air("DBl"), row As DataRow = Nothing
+                Dim low As Double = 35, high As Double = air("TDPl"), row As DataRow = Nothing
                 For iteration = 1 To 40
                     If row IsNot Nothing Then table.Rows.Remove(row)
                     row = DesignDHP(table, air, (low + high) / 2)

@@ -72,11 +72,15 @@ Public Class BinCalcTests
     <Fact>
     Public Sub FixedCapacityCalculationMeetsItsCoilLoad()
         Dim calc = DHP()
-        calc.dhpinputs.CCOutput = "Capacity"
-        calc.dhpinputs.Capacity = 150000
+        With calc.dhpinputs
+            .DBo = 92 : .WBo = 76 : .Cfmo = 3000
+            .DBr = 76 : .WBr = 63 : .Cfmr = 5000
+            .CCOutput = "Capacity"
+            .Capacity = 120000
+        End With
         Dim results = calc.CalculateDHP()
         Assert.Empty(results._debug)
-        Assert.InRange(results.Qcc, 149000, 151000)
+        Assert.InRange(results.Qcc, 119000, 121000)
     End Sub
 
     <Fact>
