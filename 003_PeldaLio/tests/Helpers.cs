@@ -46,7 +46,7 @@ namespace PeldaLio.Tests
             return new StreamReader(response).ReadToEnd();
         }
 
-                public static Action<Form> Press(string button)
+        public static Action<Form> Press(string button)
         {
             return form => Host.Click(form, button);
         }
