@@ -252,6 +252,7 @@ Partial Public Class HeatExchangerCalculator
             ' loop below resizes the pack until the width required by PdropBypass settles.
             bypassWidth = 0
             previousBypassWidth = 0
+            bypassFixed = False
 
             Do
                 ' Module width is 1000 for Size 500 and 1200 otherwise. For example, unitWidth
