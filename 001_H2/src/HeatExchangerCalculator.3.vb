@@ -551,7 +551,7 @@ Partial Public Class HeatExchangerCalculator
         enthalpyRiseSupply = enthalpySupplyOut - enthalpySupplyIn
         supplyHeat = massFlowSupply * enthalpyRiseSupply
         exhaustHeat = massFlowExhaust * enthalpyDropExhaust
-        condensate = massFlowExhaust * (moistureExhaustIn - moistureExhaustOut)
+        condensate = massFlowExhaust * 3600 * (moistureExhaustIn - moistureExhaustOut)
         condensateHeat = condensate * 4190 * tempWall / 3600 / 1000
         balanceError = Abs((exhaustHeat + condensateHeat - supplyHeat) / supplyHeat) * 100
         ' Dividing by condFactor leaves the exhaust velocity corrected for temperature only
