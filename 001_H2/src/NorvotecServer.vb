@@ -35,6 +35,7 @@ Friend Class NorvotecServer
                 ' Short timeouts make an unreachable server fail within one or two seconds.
                 localBinding.ReceiveTimeout = New TimeSpan(0, 0, 2)
                 localBinding.OpenTimeout = New TimeSpan(0, 0, 1)
+                localBinding.SendTimeout = New TimeSpan(0, 0, 2)
                 localBinding.MessageEncoding = WSMessageEncoding.Text
                 localBinding.TextEncoding = System.Text.Encoding.UTF8
 
