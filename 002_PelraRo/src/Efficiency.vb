@@ -561,7 +561,7 @@ Public Class Efficiency
                             If Abs(dr("DBsi") - dr("DBei")) < 30 Then
                                 T2 = (1 - (0.8499113395214999 - 0.00002503085747 * Abs(dr("DBsi") - dr("DBei")) ^ 3 + 0.002402965 * Abs(dr("DBsi") - dr("DBei")) ^ 2 - 0.07584752 * Abs(dr("DBsi") - dr("DBei")))) * T2 + (0.8499113395214999 - 0.00002503085747 * Abs(dr("DBsi") - dr("DBei")) ^ 3 + 0.002402965 * Abs(dr("DBsi") - dr("DBei")) ^ 2 - 0.07584752 * Abs(dr("DBsi") - dr("DBei"))) * dr("TDPp")
                             Else
-                                T2 = 0.9386789121685002 * T2 + 0.06219061203149989 * dr("TDPp")
+                                T2 = 0.9386789121685002 * T2 + 0.06132108783149981 * dr("TDPp")
 
                             End If
 
@@ -769,12 +769,12 @@ Public Class Efficiency
             TSHp_Copper = dr("TDPp")
             ' The search steps down from the dew point by 0.001 at a time. It stops when the
             ' saturated enthalpy at TSHp_Copper (funW called with wet-bulb equal to dry-bulb) is
-            ' within 0.001 of the target, and that temperature becomes the lowest allowed supply
-            ' outlet.
+            ' no more than 0.001 above the target, and that temperature becomes the lowest allowed
+            ' supply outlet.
             Do
                 TSHp_Copper = TSHp_Copper - 0.001
                 dHp_Copper = 0.24 * TSHp_Copper + (1061 + 0.444 * TSHp_Copper) * objAir.funW(TSHp_Copper, TSHp_Copper)
-            Loop Until Abs(dHp_Copper - HpiPHcpC3_Re) <= 0.001
+            Loop Until dHp_Copper - HpiPHcpC3_Re <= 0.001
             If dr("DBpo") < TSHp_Copper Then
                 dr("DBpo") = TSHp_Copper
             End If
