@@ -232,8 +232,8 @@ Public Class HeatRecovery
                         ' beyond 30.
                         If Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei"))) < 30 Then
 
-                            dT = (1 - (1.1000966138 - 0.500370548557 * (CDbl(Row.Item("Offset")) / maxlayer) - 2.503085747 / 100000.0 * (Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 3.0 + 0.002402965 * ((Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 2 - 0.07584752 * Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))))) * dT
-                            Wen = (1 - (1.1000966138 - 0.500370548557 * (CDbl(Row.Item("Offset")) / maxlayer) - 2.503085747 / 100000 * (Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 3.0 + 0.002402965 * ((Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 2 - 0.07584752 * Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))))) * Wen
+                            dT = (1 - (1.1000966138 - 0.500370548557 * (CDbl(Row.Item("Offset")) / maxlayer) - 2.503085747 / 100000.0 * (Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 3.0 + 0.002402965 * (Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 2 - 0.07584752 * Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei"))))) * dT
+                            Wen = (1 - (1.1000966138 - 0.500370548557 * (CDbl(Row.Item("Offset")) / maxlayer) - 2.503085747 / 100000 * (Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 3.0 + 0.002402965 * (Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei")))) ^ 2 - 0.07584752 * Math.Abs(CDbl(Row.Item("DBsi")) - CDbl(Row.Item("DBei"))))) * Wen
                         Else
                             dT = (1 - (1.1000966138 - 0.500370548557 * (CDbl(Row.Item("Offset")) / maxlayer) - 0.6758331516899999 + 2.1626685 - 2.2754256)) * dT
                             Wen = (1 - (1.1000966138 - 0.500370548557 * (CDbl(Row.Item("Offset")) / maxlayer) - 0.6758331516899999 + 2.1626685 - 2.2754256)) * Wen
