@@ -412,11 +412,11 @@ Public Class ModHRCDrawing
     ''' 16 accepts 50 and 59. If the code fits, it fills the text and options and returns True. If
     ''' not, it swaps to the same material at the wanted gauge, writes the new code to both results
     ''' and HRMInput, and returns False so the caller's loop recomputes. A gauge other than 14 or
-    ''' 16, or an unlisted code, returns False.
+    ''' 16, or an unlisted code, returns True, so the caller's loop stops.
     ''' </summary>
     Private Function SheetMetalGauge(ByVal Gauge As Integer, ByRef Results As clsHRMResults) As Boolean
 
-        Dim Finished As Boolean
+        Dim Finished As Boolean = True
 
         Select Case Gauge
             Case 14
@@ -486,7 +486,7 @@ Public Class ModHRCDrawing
     ''' </summary>
     Private Function SheetMetalGauge(ByVal Gauge As Integer, ByRef Results As clsDHPResults) As Boolean
 
-        Dim Finished As Boolean
+        Dim Finished As Boolean = True
 
         Select Case Gauge
             Case 14
@@ -1514,12 +1514,11 @@ Public Class ModHRCDrawing
                                 If .ByPassDamper = True Then
                                     Dim DHPMDBO As Single = GetBaseDivider(.FHSupply)
                                     Dim DHPMFF As Single = 1
-                                    ' The header-height slot takes FLExhaust + 3, not FLSupply +
-                                    ' 3. The junction uses FLSupply as its height and a divider
-                                    ' built from FHSupply.
-                                    DHPWeightDoubleFace = HRMCoilWeight(.FLSupply, .FLExhaust + 1.5 + 1.5, .FHSupply + .FHExhaust + TCSeparationDB, ExtraWidthS, .Rows, ConnectorW, 2, 1.5) + HRMJunction(.FLSupply, DHPMDBO, ConnectorW, DHPMFF, 1.5)
+                                    ' The header-height slot takes FLSupply + 3. The junction uses
+                                    ' FLSupply as its height and a divider built from FHSupply.
+                                    DHPWeightDoubleFace = HRMCoilWeight(.FLSupply, .FLSupply + 1.5 + 1.5, .FHSupply + .FHExhaust + TCSeparationDB, ExtraWidthS, .Rows, ConnectorW, 2, 1.5) + HRMJunction(.FLSupply, DHPMDBO, ConnectorW, DHPMFF, 1.5)
                                 Else
-                                    DHPWeightDoubleFace = HRMCoilWeight(.FLSupply, .FLExhaust + 1.5 + 1.5, .FHSupply + .FHExhaust + TCSeparationDB, ExtraWidthS, .Rows, ConnectorW, 2, 1.5)
+                                    DHPWeightDoubleFace = HRMCoilWeight(.FLSupply, .FLSupply + 1.5 + 1.5, .FHSupply + .FHExhaust + TCSeparationDB, ExtraWidthS, .Rows, ConnectorW, 2, 1.5)
                                 End If
 
                                 If DHPWeightDoubleFace <= 2500 Then
@@ -1795,9 +1794,9 @@ Public Class ModHRCDrawing
                 Temp10 = Fix((.FLSupply * 100) - (Temp6 * 10000) - (Temp7 * 1000) - (Temp8 * 100) - (Temp9 * 10))
                 codeBuilder.Add(Temp10)
 
-                ' The five digits are joined as text and then divided by 10. Example: FLSupply
-                ' 36.25 gives "03625", and 3625 / 10 = 362.5.
-                HRMResults.SPFaceLength = (Temp6 & Temp7 & Temp8 & Temp9 & Temp10) / 10
+                ' The five digits are joined as text and then divided by 100. Example: FLSupply
+                ' 36.25 gives "03625", and 3625 / 100 = 36.25.
+                HRMResults.SPFaceLength = (Temp6 & Temp7 & Temp8 & Temp9 & Temp10) / 100
 
                 codeBuilder.Add("-")
 
@@ -2126,7 +2125,7 @@ Public Class ModHRCDrawing
 
             End If
 
-            If DHPInput.ListAdds = True Then
+            If .ListAdds = True Then
                 codeBuilder.Add("S")
             Else
                 codeBuilder.Add("X")
