@@ -1407,7 +1407,7 @@ Public Class Pricing
 		CalcTotalAdders = CalcTotalAdders + CalcValvesPrice() * dhpSuppQty
 
 		' Add drainpan adder
-		CalcTotalAdders = CalcTotalAdders + (DrainPanAdder() * dhpSuppQty)
+		CalcTotalAdders = CalcTotalAdders + DrainPanAdder()
 
 		CalcTotalAdders = CalcTotalAdders + DuctFlangeAdder() * dhpSuppQty
 
@@ -1440,9 +1440,9 @@ Public Class Pricing
 				CalcTotalAdders = CalcTotalAdders + CalcHeaders() * dhpSuppQty
 			End If
 
-			' The offset flag picks a box by arrangement: 76 adds the mixing box and 73 adds the
-			' header box.
-			If alvirioOffset AndAlso coilArrangementID = 76 Then
+			' The offset flags pick a box by arrangement: the exhaust offset with 76 adds the
+			' mixing box and the supply offset with 73 adds the header box.
+			If otherOffset AndAlso coilArrangementID = 76 Then
 				CalcTotalAdders = CalcTotalAdders + CalcMixBox(pricingHRM) * dhpSuppQty
 			End If
 
