@@ -23,7 +23,7 @@ Module Program
             Console.WriteLine("dry efficiency exh/sup  {0:F3}  {1:F3}", vout(41), vout(42))
             Console.WriteLine("pressure out exh/sup Pa {0:F1}  {1:F1}", vout(22), vout(26))
             Console.WriteLine("heat W                  {0:F0}", vout(29))
-            Console.WriteLine("condensate kg/s         {0:F5}", vout(31))
+            Console.WriteLine("condensate kg/h         {0:F5}", vout(31))
             Console.WriteLine("face velocity exh/sup   {0:F2}  {1:F2}", vout(37), vout(38))
             Console.WriteLine("energy class            {0}", vout(45))
             Return If(vout(0) = 0, 0, 1)

@@ -740,9 +740,9 @@ Partial Public Class HeatExchangerCalculator
                 hotHeat = hotMassFlow * hotEnthalpyDrop
                 hotSensibleHeat = hotMassFlow * hotSpecificHeat * condFactor * (hotTempIn - hotTempOut) / 1000
                 coldSensibleHeat = coldMassFlow * coldSpecificHeat * (coldTempOut - coldTempIn) / 1000
-                ' condensateFlow is recomputed here without the × 3600 used inside the solve,
-                ' replacing any frost path value, and this is what VOUT(31) receives.
-                condensateFlow = hotMassFlow * (hotHumidityRatio - hotHumidityRatioOut)
+                ' condensateFlow is recomputed here per hour, as inside the solve, replacing any
+                ' frost path value, and this is what VOUT(31) receives.
+                condensateFlow = hotMassFlow * 3600 * (hotHumidityRatio - hotHumidityRatioOut)
                 condensateHeat = condensateFlow * 4190 * wallTemp / 3600 / 1000
                 heatBalance = Abs(hotHeat + condensateHeat - coldHeat) / coldHeat * 100
                 sensibleBalance = Abs(hotSensibleHeat + condensateHeat - coldSensibleHeat) / coldHeat * 100
