@@ -14,8 +14,8 @@ Partial Public Class HeatExchangerCalculator
     ' efficiencies, and the innermost loop iterates outlet temperatures until they settle.
     ' Pressure drops, minimum-drop checks and an optional pressure-difference correction follow,
     ' and results go to VOUT by fixed index with the error code in VOUT(0). All state lives in
-    ' locals shared across these nested loops, so values left by one pass, such as bypassLimited
-    ' and flowExhaustVolume, feed the next.
+    ' locals shared across these nested loops, so values left by one pass, such as
+    ' flowExhaustVolume, feed the next.
     Dim errorCode As Integer, systemType As Integer, hmultiMode As Integer, stagType As Integer, modules As Integer
     Dim passes As Integer, unevenness As Integer, channelPairs As Integer, condensationStep As Integer
     Dim iteration As Integer, stepIndex As Integer, crossflowStatus As Integer, index As Integer
@@ -170,6 +170,7 @@ Partial Public Class HeatExchangerCalculator
       ' The bypass width starts at zero, so the first geometry pass uses the full stack length.
       bypassWidth = 0
       previousBypassWidth = 0
+      bypassLimited = False
 
       ' Repeats the geometry and thermal solution while the bypass width keeps changing. A wider
       ' bypass shortens the channel stack, which changes the supply pressure drop and therefore
@@ -597,8 +598,8 @@ Partial Public Class HeatExchangerCalculator
 
         bypassResult = 0
 
-        ' bypassLimited is never set back to False, so once a floor has applied, PdropBypass is
-        ' skipped for the rest of the call, including the dry pass.
+        ' Once a floor has applied, PdropBypass is skipped for the rest of this pass; the dry
+        ' pass sizes its bypass afresh.
         If bypassLimited = False Then
           PdropBypass(flowSupply / 3600, pressureDropSupply, densitySupplyIn, plateWidth, bypassResult, bypassCode)
         End If
