@@ -54,10 +54,35 @@ Public Class HeatExchangerCalculatorTests
     Public Sub CrossH2CondensesOnAHumidExhaust()
         Dim vin = DryPoint(), vout(45) As Double
         vin(4) = 0.009 : vin(7) = -5 : vin(8) = 0.002
-        Call New HeatExchangerCalculator().CrossH2(vin, 1200, 3, vout)
+        Dim calculator As New HeatExchangerCalculator()
+        calculator.CrossH2(vin, 1200, 3, vout)
         Assert.True(vout(31) > 0)
         Assert.True(vout(24) < vin(4))
+        ' Condensate is reported per hour: the exhaust's mass flow times 3600 times its humidity drop.
+        Dim perHour = vin(1) * 3600 * (vin(4) - vout(24))
+        Assert.InRange(vout(31), perHour * 0.95, perHour * 1.05)
+        Dim plateOut(45) As Double
+        calculator.Plate(vin, 1200, 3, plateOut)
+        Assert.InRange(plateOut(31), perHour * 0.95, perHour * 1.05)
         Assert.InRange(vout(41), 0, 1)
+    End Sub
+
+    Private Shared Function FlooredBypassPoint() As Double()
+        ' At 0.6 kg/s a side the bypass of code 1 settles at its 120 mm floor.
+        Dim vin = DryPoint()
+        vin(1) = 0.6 : vin(5) = 0.6 : vin(11) = 1
+        Return vin
+    End Function
+
+    <Fact>
+    Public Sub DryPassSizesTheSamePackAfterTheBypassFloor()
+        ' On a dry point the dry reference pass rates the pack the first pass sized, bypass included.
+        Dim calculator As New HeatExchangerCalculator()
+        Dim crossOut(45) As Double, plateOut(45) As Double
+        calculator.CrossH2(FlooredBypassPoint(), 1200, 3, crossOut)
+        calculator.Plate(FlooredBypassPoint(), 1200, 3, plateOut)
+        Assert.Equal(crossOut(32), crossOut(41), 2)
+        Assert.Equal(plateOut(32), plateOut(41), 2)
     End Sub
 
     <Fact>
