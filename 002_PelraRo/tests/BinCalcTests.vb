@@ -44,15 +44,37 @@ Public Class BinCalcTests
 
     <Fact>
     Public Sub CalculateHRMSelectsSizesAndPricesAHeatRecoveryModule()
-        Dim results = HRM(95, 78).CalculateHRM()
+        Dim calc = HRM(95, 78)
+        calc.hrminputs.ListAdds = True
+        Dim results = calc.CalculateHRM()
         Assert.Empty(results._debug)
         Assert.Equal(95, results.DBpi)
         Assert.InRange(results.DBpo, 70, 95)
         Assert.InRange(results.DBro, 70, 95)
         Assert.True(results.Weight > 0)
         Assert.StartsWith("HA", results.OrderCode)
+        Assert.EndsWith("S", results.OrderCode)
+        Assert.Equal(72, results.SPFaceLength)
         Assert.True(results.TotalPrice > 0)
         Assert.True(results.TotalYearlySavings > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ArrangementSeventyThreeRecoversHeatBelowAThirtyDegreeDifference()
+        Dim calc = HRM(45, 40)
+        calc.hrminputs.ModelStyleID = 44 : calc.hrminputs.Arrangement = 73
+        Dim results = calc.CalculateHRM()
+        Assert.InRange(results.DBro, 46, 69)
+        Assert.True(results.TotalYearlySavings > 0)
+    End Sub
+
+    <Fact>
+    Public Sub AnUnlistedSheetMetalCodeEndsTheWeightLoop()
+        Dim calc = HRM(95, 78)
+        calc.hrminputs.SheetMetal = 0
+        Dim results = calc.CalculateHRM()
+        Assert.True(results.Weight > 0)
+        Assert.StartsWith("HA", results.OrderCode)
     End Sub
 
     <Fact>

@@ -55,4 +55,16 @@ Public Class PricingTests
         Assert.True(half > 0)
         Assert.Equal(half * 1.2D, fiveEighths, 2)
     End Sub
+
+    <Fact>
+    Public Sub DrainPanCountsEachUnitOnce()
+        Dim adders = Function(quantity As Integer, drainPan As Boolean)
+                         Dim row = PriceRow("1/2")
+                         row("ModelStyleID") = 25 : row("Quantity") = quantity : row("DrainPan") = drainPan
+                         Return New Pricing(row).CalcTotalAdders()
+                     End Function
+        Dim onePan = adders(1, True) - adders(1, False)
+        Assert.True(onePan > 0)
+        Assert.Equal(2 * onePan, adders(2, True) - adders(2, False))
+    End Sub
 End Class
