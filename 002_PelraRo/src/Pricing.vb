@@ -1440,8 +1440,9 @@ Public Class Pricing
 				CalcTotalAdders = CalcTotalAdders + CalcHeaders() * dhpSuppQty
 			End If
 
-			' The offset flags pick a box by arrangement: the exhaust offset with 76 adds the
-			' mixing box and the supply offset with 73 adds the header box.
+			' The offset flags pick a box by arrangement: otherOffset with 76 adds the mixing box,
+			' sized on the exhaust height, and alvirioOffset with 73 adds the header box, sized on
+			' the supply height.
 			If otherOffset AndAlso coilArrangementID = 76 Then
 				CalcTotalAdders = CalcTotalAdders + CalcMixBox(pricingHRM) * dhpSuppQty
 			End If
