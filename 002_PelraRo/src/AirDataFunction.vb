@@ -314,8 +314,8 @@ Public Class AirDataFunction
         funSPECV = 0.3705013888888889 * (dbt + 459.67) * (1 + 1.6078 * funW(dbt, wbt)) / PAT
     End Function
     Public Function funMin(ByVal v1 As Double, ByVal v2 As Double) As Double
-        ' Returns the larger of the two values. On a tie it returns v2.
-        If v1 <= v2 Then
+        ' Returns the smaller of the two values. On a tie it returns v2.
+        If v1 >= v2 Then
             funMin = v2
         Else
             funMin = v1
@@ -513,15 +513,16 @@ L0:
             Select Case OD1
                 Case "3/8"
                     ' The offset maps the lowest covered density to index 2. For Ap, densityadj is
-                    ' 6, so density 8 reads Ap(2) = 1.6953 and density 20 reads Ap(14).
+                    ' 6, so density 8 reads Ap(2) = 1.6953 and density 20 reads Ap(14). A density
+                    ' below the table, such as 6 or 7 here, reads its lowest covered density.
                     densityadj = CInt(Ap(0) - 2)
-                    funAdelp = Ap(density - densityadj)
+                    funAdelp = Ap(Math.Max(density - densityadj, 2))
                 Case "1/2"
                     densityadj = CInt(A2(0) - 2)
-                    funAdelp = A2(density - densityadj)
+                    funAdelp = A2(Math.Max(density - densityadj, 2))
                 Case "5/8"
                     densityadj = CInt(A4(0) - 2)
-                    funAdelp = A4(density - densityadj)
+                    funAdelp = A4(Math.Max(density - densityadj, 2))
                 Case Else
                     Exit Select
             End Select
@@ -531,10 +532,10 @@ L0:
             Select Case finType1
                 Case "3/8"
                     densityadj = CInt(A1(0) - 2)
-                    funAdelp = A1(density - densityadj)
+                    funAdelp = A1(Math.Max(density - densityadj, 2))
                 Case "1/2"
                     densityadj = CInt(A3(0) - 2)
-                    funAdelp = A3(density - densityadj)
+                    funAdelp = A3(Math.Max(density - densityadj, 2))
                 Case Else
                     Exit Select
             End Select
@@ -572,13 +573,13 @@ L0:
                     ' For example, density 9 with Bp gives densityadj 6, so it reads Bp(3) =
                     ' 184500.
                     densityadj = CInt(Bp(0) - 2)
-                    funBdelp = Bp(density - densityadj)
+                    funBdelp = Bp(Math.Max(density - densityadj, 2))
                 Case "1/2"
                     densityadj = CInt(B2(0) - 2)
-                    funBdelp = B2(density - densityadj)
+                    funBdelp = B2(Math.Max(density - densityadj, 2))
                 Case "5/8"
                     densityadj = CInt(B4(0) - 2)
-                    funBdelp = B4(density - densityadj)
+                    funBdelp = B4(Math.Max(density - densityadj, 2))
                 Case Else
                     Exit Select
             End Select
@@ -588,10 +589,10 @@ L0:
             Select Case finType1
                 Case "3/8"
                     densityadj = CInt(B1(0) - 2)
-                    funBdelp = B1(density - densityadj)
+                    funBdelp = B1(Math.Max(density - densityadj, 2))
                 Case "1/2"
                     densityadj = CInt(B3(0) - 2)
-                    funBdelp = B3(density - densityadj)
+                    funBdelp = B3(Math.Max(density - densityadj, 2))
                 Case Else
                     Exit Select
             End Select

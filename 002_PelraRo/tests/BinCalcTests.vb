@@ -69,6 +69,14 @@ Public Class BinCalcTests
     End Sub
 
     <Fact>
+    Public Sub ThreeEighthsTubesBelowEightFinsTakeTheLowestListedPressureDrop()
+        Dim calc = HRM(95, 78)
+        calc.hrminputs.Tube = "3/8" : calc.hrminputs.FPI = 6
+        Dim results = calc.CalculateHRM()
+        Assert.InRange(results.dPp, 0.01, 1)
+    End Sub
+
+    <Fact>
     Public Sub AnUnlistedSheetMetalCodeEndsTheWeightLoop()
         Dim calc = HRM(95, 78)
         calc.hrminputs.SheetMetal = 0

@@ -21,4 +21,11 @@ Public Class EfficiencyTests
         Assert.Equal(CDbl(standard("dPp")), CDbl(mixed("dPp")), 9)
         Assert.NotEqual(CDbl(standard("dPr")), CDbl(mixed("dPr")))
     End Sub
+
+    <Fact>
+    Public Sub MinimumTakesTheSmallerValue()
+        Dim air As New AirDataFunction(14.696, 1.0)
+        Assert.Equal(2.0, air.funMin(2, 3))
+        Assert.Equal(2.0, air.funMin(3, 2))
+    End Sub
 End Class
