@@ -2157,13 +2157,17 @@ Public Class ModHRCDrawing
                 Return 4.75
             Case 3.125
                 Return 5.25
+            Case 3.625
+                Return 5.75
+            Case 4.125
+                Return 6.25
         End Select
 
     End Function
 
     ''' <summary>
-    ''' Takes the same diameter keys as HeaderSize. Any other diameter returns the Single default of
-    ''' 0.
+    ''' Takes HeaderSize's diameter keys up to 3.125. Any other diameter returns the Single default
+    ''' of 0.
     ''' </summary>
     Public Function HeaderTubeWeight(ByVal diameter As Single) As Single
 

@@ -77,6 +77,18 @@ Public Class BinCalcTests
     End Sub
 
     <Fact>
+    Public Sub StyleFortyFourSizesTheFlangesOfTheLargeVaporHeaders()
+        For Each flow In {40000, 70000}
+            Dim calc = HRM(95, 78)
+            With calc.hrminputs
+                .ModelStyleID = 44 : .Rows = 6 : .CFMs = flow : .CFMe = flow
+            End With
+            Dim results = calc.CalculateHRM()
+            Assert.Equal(results.SPVaporHeader + 2.125F, results.SPBottomFlange)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub AnUnlistedSheetMetalCodeEndsTheWeightLoop()
         Dim calc = HRM(95, 78)
         calc.hrminputs.SheetMetal = 0
