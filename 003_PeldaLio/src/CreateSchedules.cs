@@ -317,8 +317,11 @@ namespace PeldaLio
                                                         int iColumn = 0;
                                                         AddFields(view, e, bSecondary, fieldList, ms.Entries, ref iColumn);
 
-                                                        // how we are sorted
-                                                        definition.AddSortGroupField(new ScheduleSortGroupField(fieldList[0].FieldId));
+                                                        // how we are sorted, when a column was added
+                                                        if (fieldList.Count > 0)
+                                                        {
+                                                            definition.AddSortGroupField(new ScheduleSortGroupField(fieldList[0].FieldId));
+                                                        }
 
                                                         m_Added.Add(new ScheduleData(view.Name));
                                                     }

@@ -109,6 +109,24 @@ namespace PeldaLio.Tests
         }
 
         [Fact]
+        public void CreateSchedulesBuildsAScheduleForAnElementWithoutItsColumns()
+        {
+            var uiApp = Commands.SampleModel();
+            var document = uiApp.ActiveUIDocument.Document;
+            var schedule = RevitDataTypes.s_HVACSSchedules[0];
+            var flags = new[] { (RevitDataTypes.RDT_DataProvider, "HVAC Solution"), (RevitDataTypes.RDT_UseBothUnitsOfMeasure, "1"), (schedule.ScheduleID, "Yes") };
+            foreach (var (code, value) in flags)
+            {
+                Commands.Marked(document, "AHU-1").AddParameter(new Parameter(new ExternalDefinition(RevitDataTypes.GetGuid(code), code.ToString(), "TEXT"), value));
+            }
+            string[] added = null;
+            Action<Form> lists = form => { added = Rows(form, "listViewAdded"); Commands.Press("Close")(form); };
+            // offered twice, so that an error message shown first is closed and the lists are still read
+            Assert.Equal(Result.Succeeded, Commands.Run(uiApp, "CreateSchedules", out string message, lists, lists));
+            Assert.Contains(schedule.Title, added);
+        }
+
+        [Fact]
         public void SecondaryCopiesFollowTheProjectsDefaultSchedulesSetting()
         {
             var uiApp = Commands.SampleModel();
