@@ -498,9 +498,9 @@ L0:
         Dim densityadj As Integer
         funAdelp = 0.0
         Dim OD1, finType1 As String
-        ' In each table element 0 is the lowest density covered and values start at index 2. Each
-        ' length is two more than the number of densities covered; for example, A2 covers 6 to 20
-        ' with 15 values in 17 slots.
+        ' In each table elements 0 and 1 are the lowest and highest density covered, and values
+        ' start at index 2. Each length is two more than the number of densities covered; for
+        ' example, A2 covers 6 to 20 with 15 values in 17 slots.
         Ap = New Double(14) {8.0, 20.0, 1.6953, 1.6983, 1.7014, 1.6943, 1.6873, 1.685, 1.6828, 1.6649, 1.6472, 1.6125, 1.5786, 1.5847, 1.5909}
         A1 = New Double(12) {10.0, 20.0, 1.68, 1.6568, 1.6339, 1.6173, 1.595, 1.5746, 1.5545, 1.5427, 1.531, 1.5127, 1.4947}
         A2 = New Double(16) {6.0, 20.0, 1.7725, 1.7584, 1.7445, 1.7315, 1.7186, 1.6988, 1.6792, 1.6813, 1.6835, 1.6699, 1.6564, 1.6317, 1.6073, 1.5926, 1.578}
@@ -514,15 +514,15 @@ L0:
                 Case "3/8"
                     ' The offset maps the lowest covered density to index 2. For Ap, densityadj is
                     ' 6, so density 8 reads Ap(2) = 1.6953 and density 20 reads Ap(14). A density
-                    ' below the table, such as 6 or 7 here, reads its lowest covered density.
+                    ' outside the table, such as 6 or 7 here, reads its nearest covered density.
                     densityadj = CInt(Ap(0) - 2)
-                    funAdelp = Ap(Math.Max(density - densityadj, 2))
+                    funAdelp = Ap(Math.Min(Math.Max(density, Ap(0)), Ap(1)) - densityadj)
                 Case "1/2"
                     densityadj = CInt(A2(0) - 2)
-                    funAdelp = A2(Math.Max(density - densityadj, 2))
+                    funAdelp = A2(Math.Min(Math.Max(density, A2(0)), A2(1)) - densityadj)
                 Case "5/8"
                     densityadj = CInt(A4(0) - 2)
-                    funAdelp = A4(Math.Max(density - densityadj, 2))
+                    funAdelp = A4(Math.Min(Math.Max(density, A4(0)), A4(1)) - densityadj)
                 Case Else
                     Exit Select
             End Select
@@ -532,10 +532,10 @@ L0:
             Select Case finType1
                 Case "3/8"
                     densityadj = CInt(A1(0) - 2)
-                    funAdelp = A1(Math.Max(density - densityadj, 2))
+                    funAdelp = A1(Math.Min(Math.Max(density, A1(0)), A1(1)) - densityadj)
                 Case "1/2"
                     densityadj = CInt(A3(0) - 2)
-                    funAdelp = A3(Math.Max(density - densityadj, 2))
+                    funAdelp = A3(Math.Min(Math.Max(density, A3(0)), A3(1)) - densityadj)
                 Case Else
                     Exit Select
             End Select
@@ -573,13 +573,13 @@ L0:
                     ' For example, density 9 with Bp gives densityadj 6, so it reads Bp(3) =
                     ' 184500.
                     densityadj = CInt(Bp(0) - 2)
-                    funBdelp = Bp(Math.Max(density - densityadj, 2))
+                    funBdelp = Bp(Math.Min(Math.Max(density, Bp(0)), Bp(1)) - densityadj)
                 Case "1/2"
                     densityadj = CInt(B2(0) - 2)
-                    funBdelp = B2(Math.Max(density - densityadj, 2))
+                    funBdelp = B2(Math.Min(Math.Max(density, B2(0)), B2(1)) - densityadj)
                 Case "5/8"
                     densityadj = CInt(B4(0) - 2)
-                    funBdelp = B4(Math.Max(density - densityadj, 2))
+                    funBdelp = B4(Math.Min(Math.Max(density, B4(0)), B4(1)) - densityadj)
                 Case Else
                     Exit Select
             End Select
@@ -589,10 +589,10 @@ L0:
             Select Case finType1
                 Case "3/8"
                     densityadj = CInt(B1(0) - 2)
-                    funBdelp = B1(Math.Max(density - densityadj, 2))
+                    funBdelp = B1(Math.Min(Math.Max(density, B1(0)), B1(1)) - densityadj)
                 Case "1/2"
                     densityadj = CInt(B3(0) - 2)
-                    funBdelp = B3(Math.Max(density - densityadj, 2))
+                    funBdelp = B3(Math.Min(Math.Max(density, B3(0)), B3(1)) - densityadj)
                 Case Else
                     Exit Select
             End Select

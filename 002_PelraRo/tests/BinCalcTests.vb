@@ -69,11 +69,13 @@ Public Class BinCalcTests
     End Sub
 
     <Fact>
-    Public Sub ThreeEighthsTubesBelowEightFinsTakeTheLowestListedPressureDrop()
-        Dim calc = HRM(95, 78)
-        calc.hrminputs.Tube = "3/8" : calc.hrminputs.FPI = 6
-        Dim results = calc.CalculateHRM()
-        Assert.InRange(results.dPp, 0.01, 1)
+    Public Sub FinDensitiesOutsideAPressureDropTableTakeItsNearestListedDensity()
+        For Each tube In {"3/8", "5/8"}
+            Dim calc = HRM(95, 78)
+            calc.hrminputs.Tube = tube : calc.hrminputs.FPI = If(tube = "3/8", 6, 16)
+            Dim results = calc.CalculateHRM()
+            Assert.InRange(results.dPp, 0.01, 1)
+        Next
     End Sub
 
     <Fact>
